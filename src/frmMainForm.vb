@@ -163,10 +163,10 @@ Public Class frmMainForm
 
         sDisplayText = Me.moTurtleNumberCountList.Item(nLoop).TurtleNumber
         ' This gives a singular or plural suffix, for example "(1 record)" or "(3 records)".
-        If Me.moTurtleNumberCountList.Item(nLoop).c = 1 Then
+        If Me.moTurtleNumberCountList.Item(nLoop).TurtleNumberCount = 1 Then
           sDisplayText = sDisplayText & " (1 record)"
         Else
-          sDisplayText = sDisplayText & " (" & System.Convert.ToString(Me.moTurtleNumberCountList.Item(nLoop).c) & " records)"
+          sDisplayText = sDisplayText & " (" & System.Convert.ToString(Me.moTurtleNumberCountList.Item(nLoop).TurtleNumberCount) & " records)"
         End If
 
         sTurtleNumber = Me.moTurtleNumberCountList.Item(nLoop).TurtleNumber
