@@ -41,11 +41,11 @@ Public Class frmMainForm
     Me.moTurtleNumberCountList = New TurtleNumberCountList()
     Me.moMatchingTurtleNumberCountLinkLabelList = New List(Of LinkLabel)()
 
-    ' The database file is expected beside the executable. The trailing backslash is added so the
-    ' file name can be appended directly.
+    ' The database file is expected beside the executable. The trailing directory separator is
+    ' added so the file name can be appended directly.
     Me.msAppDir = System.IO.Path.GetDirectoryName( _
       System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0).FullyQualifiedName) _
-        & "\"
+        & System.IO.Path.DirectorySeparatorChar
     Me.msTagAllDataSqliteFileName = Me.msAppDir & TAG_ALL_DATA_SQLITE_FILE
 
     ' These defaults replace the designer's 1970–2099 values with 1 January of this year through
