@@ -74,6 +74,7 @@ Public Class JobTests
         Using oForm As frmMainForm = OpenForm(), oTimer As New Timer() With {.Interval = 100}
             Dim sCaption As String = Nothing
             Dim sMessage As String = Nothing
+            ' The warning is modal: a timer on this thread reads and closes Mono's message box.
             AddHandler oTimer.Tick,
                 Sub(sender, e)
                     For Each oOpen As Form In Application.OpenForms

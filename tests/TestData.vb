@@ -32,7 +32,7 @@ Friend Module TestData
     End Function
 
     Friend Function OpenForm() As frmMainForm
-        Dim unused As String = DatabaseFile
+        Assert.True(File.Exists(DatabaseFile))
         Dim oForm As New frmMainForm()
         oForm.Show()
         Return oForm
