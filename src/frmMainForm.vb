@@ -15,6 +15,7 @@ Public Class frmMainForm
   Private moTurtleNumberCountList As TurtleNumberCountList
   Private moIncludeColumn As IncludeColumn = New IncludeColumn()
   Private moMatchingTurtleNumberCountLinkLabelList As List(Of LinkLabel)
+  Private msSearchString As String = String.Empty
 
 #End Region '--------------------------------------------------------------------------------------
 
@@ -132,9 +133,9 @@ Public Class frmMainForm
         Exit Sub
       End If
 
-      ' The checkbox states are copied into moIncludeColumn because the details view reads that
-      ' later. Highlighting follows the last search, even if the boxes change before a turtle is
-      ' opened.
+      ' The checkbox states are copied into moIncludeColumn, and the search text into
+      ' msSearchString, because the details view reads them later. Highlighting follows the last
+      ' search, even if the boxes or the text change before a turtle is opened.
       Me.moIncludeColumn.TurtleNumber = Me.chkIncludeTurtleNumber.Checked
       Me.moIncludeColumn.AdditionalRemarks = Me.chkIncludeAdditionalRemarks.Checked
       Me.moIncludeColumn.LFF = Me.chkIncludeLFF.Checked
@@ -147,6 +148,7 @@ Public Class frmMainForm
       System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
       Application.DoEvents()
       sSearchString = Me.txtSearchString.Text.Trim()
+      Me.msSearchString = sSearchString
 
       ' With the date filter off, both dates stay DateTime.MinValue for the loader.
       If Me.chkFilterByDateRange.Checked Then
@@ -190,12 +192,13 @@ Public Class frmMainForm
       Me.lblMatchingTurtleNumberCount.Text = String.Format("Matching turtle numbers ({0})", Me.moMatchingTurtleNumberCountLinkLabelList.Count)
 
     Catch oException As System.Exception
-      'Keep running the application.
-      'Forget trying to display a dialog box - something went wrong.
+      'Keep running the application, but say that the search failed rather than show an empty or
+      'partial list as its result.
+      MessageBox.Show("The search failed: " & oException.Message, "TagFinder", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
 
     Finally
       ' The Finally block puts the cursor back whether the search ends normally, exits early or
-      ' throws; the Catch swallows every exception.
+      ' throws; the Catch reports every exception.
       System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
       Application.DoEvents()
 
@@ -239,9 +242,9 @@ Public Class frmMainForm
   End Sub 'AddExistingTurtleNumberCountItem'
 
   ''' <summary>
-  ''' Returns to the search screen and removes the old result links. pnlScreen01 is placed just
-  ''' under the header, at y = header height (13 in the designer), and screen 02 is hidden behind
-  ''' it.
+  ''' Returns to the search screen and removes and disposes the old result links. pnlScreen01 is
+  ''' placed just under the header, at y = header height (13 in the designer), and screen 02 is
+  ''' hidden behind it.
   ''' </summary>
   Private Sub ClearTurtleNumberCountList()
 
@@ -256,6 +259,9 @@ Public Class frmMainForm
     Application.DoEvents()
     Me.lblMatchingTurtleNumberCount.Text = "Matching turtle numbers (0)"
     Me.pnlSearchResultList.Controls.Clear()
+    For Each oLinkLabel As LinkLabel In Me.moMatchingTurtleNumberCountLinkLabelList
+      oLinkLabel.Dispose()
+    Next oLinkLabel
     Me.moMatchingTurtleNumberCountLinkLabelList.Clear()
     Me.moMatchingTurtleNumberCountLinkLabelList = New List(Of LinkLabel)()
     Application.DoEvents()
@@ -275,9 +281,8 @@ Public Class frmMainForm
     Dim sSearchResultDetail As String = String.Empty
 
     Try
-      ' The search text is read again from the text box here, not kept from the search that
-      ' produced the list.
-      sSearchString = Me.txtSearchString.Text.Trim()
+      ' The search text is the one kept from the search that produced the list.
+      sSearchString = Me.msSearchString
 
       If Me.moIncludeColumn.TurtleNumber Then
         sSearchResult = sSearchResult & "Turtle Number: " & Me.FormatDetailValue(oTagRecord.TurtleNumber, sSearchString, False)

@@ -70,32 +70,26 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub SearchWithNoColumnTickedWarnsAndSearchesNothing()
-        Using oForm As frmMainForm = OpenForm(), oTimer As New Timer() With {.Interval = 100}
-            Dim sCaption As String = Nothing
-            Dim sMessage As String = Nothing
-            ' The warning is modal: a timer on this thread reads and closes Mono's message box.
-            AddHandler oTimer.Tick,
-                Sub(sender, e)
-                    For Each oOpen As Form In Application.OpenForms
-                        If oOpen IsNot oForm Then
-                            sCaption = oOpen.Text
-                            sMessage = CStr(oOpen.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oOpen))
-                            oTimer.Stop()
-                            oOpen.Close()
-                        End If
-                    Next
-                End Sub
+    Public Sub SearchWarnsWhenNoColumnIsTickedOrTheDatabaseFails()
+        Using oForm As frmMainForm = OpenForm()
             Search(oForm, "T100")
             Assert.Equal(1, ResultLinks(oForm).Count)
 
             Click(Find(Of PictureBox)(oForm, "picClearAllIncludeColumns"))
-            oTimer.Start()
-            Search(oForm, "T200")
-
-            Assert.Equal("TagFinder", sCaption)
-            Assert.Equal("Select one or more columns to include in the search.", sMessage)
+            Assert.Equal({"TagFinder", "Select one or more columns to include in the search."}, SearchAndReadMessage(oForm, "T200"))
             Assert.Equal({"T100 (2 records)"}, ResultTexts(oForm))
+
+            Click(Find(Of PictureBox)(oForm, "picSelectAllIncludeColumns"))
+            File.Move(DatabaseFile, DatabaseFile & ".away")
+            Try
+                Dim aMessage() As String = SearchAndReadMessage(oForm, "T200")
+                Assert.Equal("TagFinder", aMessage(0))
+                Assert.StartsWith("The search failed: ", aMessage(1))
+            Finally
+                File.Delete(DatabaseFile)
+                File.Move(DatabaseFile & ".away", DatabaseFile)
+            End Try
+            Assert.Empty(ResultLinks(oForm))
         End Using
     End Sub
 

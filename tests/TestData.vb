@@ -55,6 +55,30 @@ Friend Module TestData
         Click(Find(Of LinkLabel)(oForm, "lnkSearchByString"))
     End Sub
 
+    ''' <summary>
+    ''' Searches and returns the caption and text of the message box that the search shows, or
+    ''' Nothing. The box is modal: a timer on this thread reads and closes Mono's message box.
+    ''' </summary>
+    Friend Function SearchAndReadMessage(ByVal oForm As Form, ByVal sText As String) As String()
+        Dim aMessage() As String = Nothing
+        Using oTimer As New Timer() With {.Interval = 100}
+            AddHandler oTimer.Tick,
+                Sub(sender, e)
+                    For Each oOpen As Form In Application.OpenForms
+                        If oOpen IsNot oForm Then
+                            aMessage = {oOpen.Text, CStr(oOpen.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oOpen))}
+                            oTimer.Stop()
+                            oOpen.Close()
+                            Exit For
+                        End If
+                    Next
+                End Sub
+            oTimer.Start()
+            Search(oForm, sText)
+        End Using
+        Return aMessage
+    End Function
+
     Friend Function ResultLinks(ByVal oForm As Form) As List(Of LinkLabel)
         Dim oLinks As New List(Of LinkLabel)
         For Each oControl As Control In Find(Of Panel)(oForm, "pnlSearchResultList").Controls
