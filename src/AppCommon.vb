@@ -1,6 +1,5 @@
 Imports System.Text
 Imports System.Text.RegularExpressions
-Imports System.Threading
 Public Class AppCommon
 
     ''' <summary>
@@ -13,7 +12,7 @@ Public Class AppCommon
 
         ' We'll assume that we're dealing with a short string, so we'll let the
         ' strinbuilder's auto growth manage the buffer for now.
-        Dim oStringBuilder As New StringBuilder(CInt(sWildcard.Length + 8))
+        Dim oStringBuilder As New StringBuilder(sWildcard.Length + 8)
         oStringBuilder.Append("^")
 
         For i = 0 To sWildcard.Length() - 1
@@ -21,20 +20,17 @@ Public Class AppCommon
             Select Case cWildcard
                 Case "*"c
                     oStringBuilder.Append(".*")
-                    Exit Select
                 Case "?"c
                     oStringBuilder.Append(".")
-                    Exit Select
-                ' A backslash makes the next character literal, and Interlocked.Increment moves i
-                ' past it so the loop skips it. A trailing backslash adds nothing.
+                ' A backslash makes the next character literal, and i is moved past it so the
+                ' loop skips it. A trailing backslash adds nothing.
                 Case "\"c
                     If i < sWildcard.Length() - 1 Then
-                        oStringBuilder.Append(Regex.Escape(sWildcard.Chars(Interlocked.Increment(i)).ToString()))
+                        i += 1
+                        oStringBuilder.Append(Regex.Escape(sWildcard.Chars(i).ToString()))
                     End If
-                    Exit Select
                 Case Else
                     oStringBuilder.Append(Regex.Escape(sWildcard.Chars(i).ToString()))
-                    Exit Select
             End Select
         Next
         oStringBuilder.Append("$")
