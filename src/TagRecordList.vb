@@ -48,8 +48,7 @@ Public Class TagRecordList
     Default Public Property Item(ByVal index As Integer) As TagRecord
         Get
             If (moTagRecordList IsNot Nothing) AndAlso (0 <= index) AndAlso (index <= moTagRecordList.Count - 1) Then
-                Dim o As TagRecord = moTagRecordList.Item(index)
-                Return o
+                Return moTagRecordList.Item(index)
             Else
                 Return Nothing ' Do not throw an exception.
             End If

@@ -43,8 +43,7 @@ Public Class TurtleNumberCountList
     Default Public Property Item(ByVal index As Integer) As TurtleNumberCount
         Get
             If (moTurtleNumberCountList IsNot Nothing) AndAlso (0 <= index) AndAlso (index <= moTurtleNumberCountList.Count - 1) Then
-                Dim o As TurtleNumberCount = moTurtleNumberCountList.Item(index)
-                Return o
+                Return moTurtleNumberCountList.Item(index)
             Else
                 Return Nothing ' Do not throw an exception.
             End If

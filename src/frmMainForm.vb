@@ -1,4 +1,3 @@
-Imports PrivoDex.Dalvovio.Common
 Imports PrivoDex.Dalvovio.TagFinderInHand.AppCommon
 Imports System.Text.RegularExpressions
 ''' <summary>
@@ -168,7 +167,7 @@ Public Class frmMainForm
         If Me.moTurtleNumberCountList.Item(nLoop).TurtleNumberCount = 1 Then
           sDisplayText = sDisplayText & " (1 record)"
         Else
-          sDisplayText = sDisplayText & " (" & System.Convert.ToString(Me.moTurtleNumberCountList.Item(nLoop).TurtleNumberCount) & " records)"
+          sDisplayText = sDisplayText & " (" & Me.moTurtleNumberCountList.Item(nLoop).TurtleNumberCount & " records)"
         End If
 
         sTurtleNumber = Me.moTurtleNumberCountList.Item(nLoop).TurtleNumber
@@ -411,7 +410,7 @@ Public Class frmMainForm
     oLinkLabel = CType(sender, LinkLabel)
 
     ' The label shows the link's whole text, including its record count.
-    Me.lblDetailsForTurtleNumber.Text = "Details - Turtle #" & System.Convert.ToString(oLinkLabel.Text)
+    Me.lblDetailsForTurtleNumber.Text = "Details - Turtle #" & oLinkLabel.Text
     Application.DoEvents()
     Application.DoEvents()
 
